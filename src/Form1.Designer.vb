@@ -28,11 +28,11 @@ Partial Class Form1
         Me.Label1 = New System.Windows.Forms.Label()
         Me.nPointsAboveBottom = New System.Windows.Forms.NumericUpDown()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.CheckBox1 = New System.Windows.Forms.CheckBox()
-        Me.NumericUpDown1 = New System.Windows.Forms.NumericUpDown()
+        Me.chkUseFullPath = New System.Windows.Forms.CheckBox()
+        Me.nFontSize = New System.Windows.Forms.NumericUpDown()
         Me.Label3 = New System.Windows.Forms.Label()
         CType(Me.nPointsAboveBottom, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.NumericUpDown1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nFontSize, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'btnOpenPDFFile
@@ -87,24 +87,24 @@ Partial Class Form1
         Me.Label2.TabIndex = 5
         Me.Label2.Text = "Use full file path:"
         '
-        'CheckBox1
+        'chkUseFullPath
         '
-        Me.CheckBox1.AutoSize = True
-        Me.CheckBox1.Checked = True
-        Me.CheckBox1.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.CheckBox1.Location = New System.Drawing.Point(439, 94)
-        Me.CheckBox1.Name = "CheckBox1"
-        Me.CheckBox1.Size = New System.Drawing.Size(15, 14)
-        Me.CheckBox1.TabIndex = 6
-        Me.CheckBox1.UseVisualStyleBackColor = True
+        Me.chkUseFullPath.AutoSize = True
+        Me.chkUseFullPath.Checked = True
+        Me.chkUseFullPath.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.chkUseFullPath.Location = New System.Drawing.Point(439, 94)
+        Me.chkUseFullPath.Name = "chkUseFullPath"
+        Me.chkUseFullPath.Size = New System.Drawing.Size(15, 14)
+        Me.chkUseFullPath.TabIndex = 6
+        Me.chkUseFullPath.UseVisualStyleBackColor = True
         '
-        'NumericUpDown1
+        'nFontSize
         '
-        Me.NumericUpDown1.Location = New System.Drawing.Point(439, 68)
-        Me.NumericUpDown1.Name = "NumericUpDown1"
-        Me.NumericUpDown1.Size = New System.Drawing.Size(41, 20)
-        Me.NumericUpDown1.TabIndex = 8
-        Me.NumericUpDown1.Value = New Decimal(New Integer() {10, 0, 0, 0})
+        Me.nFontSize.Location = New System.Drawing.Point(439, 68)
+        Me.nFontSize.Name = "nFontSize"
+        Me.nFontSize.Size = New System.Drawing.Size(41, 20)
+        Me.nFontSize.TabIndex = 8
+        Me.nFontSize.Value = New Decimal(New Integer() {10, 0, 0, 0})
         '
         'Label3
         '
@@ -120,9 +120,9 @@ Partial Class Form1
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(492, 124)
-        Me.Controls.Add(Me.NumericUpDown1)
+        Me.Controls.Add(Me.nFontSize)
         Me.Controls.Add(Me.Label3)
-        Me.Controls.Add(Me.CheckBox1)
+        Me.Controls.Add(Me.chkUseFullPath)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.nPointsAboveBottom)
         Me.Controls.Add(Me.Label1)
@@ -132,7 +132,7 @@ Partial Class Form1
         Me.Name = "Form1"
         Me.Text = "Form1"
         CType(Me.nPointsAboveBottom, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.NumericUpDown1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nFontSize, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -143,8 +143,8 @@ Partial Class Form1
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents nPointsAboveBottom As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label2 As System.Windows.Forms.Label
-    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
-    Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkUseFullPath As System.Windows.Forms.CheckBox
+    Friend WithEvents nFontSize As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label3 As System.Windows.Forms.Label
 
 End Class

@@ -46,7 +46,7 @@ Public Class Form1
         oBlack = avJS.color.black
 
         Dim sFilenameReport As String = Nothing
-        If CheckBox1.Checked Then
+        If chkUseFullPath.Checked Then
             sFilenameReport = sFilename
         Else
             sFilenameReport = avDoc.GetFileName()
@@ -62,7 +62,7 @@ Public Class Form1
 
         ' The page range is zero-based and inclusive. A 5-page file gives 0 to 4, so every page is
         ' stamped.
-        avJS.addWatermarkFromText(sFilenameReport, 1, "Helvetica", CType(NumericUpDown1.Value, Integer), oBlack, 0, avDoc.GetNumPages - 1, True, True, True, 1, 4, 0, CType(nPointsAboveBottom.Value, Integer), False, 1.0, False, 0, 1.0)
+        avJS.addWatermarkFromText(sFilenameReport, 1, "Helvetica", CType(nFontSize.Value, Integer), oBlack, 0, avDoc.GetNumPages - 1, True, True, True, 1, 4, 0, CType(nPointsAboveBottom.Value, Integer), False, 1.0, False, 0, 1.0)
 
         Dim sOutputFile As String = Path.Combine(fi.DirectoryName, "output", fi.Name)
         bok = avDoc.Save(33, sOutputFile)

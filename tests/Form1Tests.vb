@@ -66,7 +66,7 @@ Public Class Form1Tests
     Public Sub StampsTheFullPathCentredOnEveryPage()
         Dim sFilename As String = MakePdf(3)
         Dim source As Byte() = File.ReadAllBytes(sFilename)
-        form.NumericUpDown1.Value = 12
+        form.nFontSize.Value = 12
         form.nPointsAboveBottom.Value = 30
 
         Assert.Equal(1, ClickGo(sFilename))
@@ -85,7 +85,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub StampsTheFileNameAloneWhenFullPathIsCleared()
         Dim sFilename As String = MakePdf(1)
-        form.CheckBox1.Checked = False
+        form.chkUseFullPath.Checked = False
 
         ClickGo(sFilename)
 
