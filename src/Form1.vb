@@ -25,14 +25,14 @@ Public Class Form1
     ''' </summary>
     Private Sub AddWaterMark(ByVal sFilename As String)
         Dim acroApp As Acrobat.CAcroApp
-        Dim avDoc As Acrobat.CAcroPDDoc
-        avDoc = CreateObject("AcroExch.PDDoc")
-        If avDoc Is Nothing Then
+        Dim pdDoc As Acrobat.CAcroPDDoc
+        pdDoc = CreateObject("AcroExch.PDDoc")
+        If pdDoc Is Nothing Then
             MessageBox.Show("Failed to create Acrobat PDDoc object.")
             End
         End If
         Dim bok As Integer
-        bok = avDoc.Open(sFilename)
+        bok = pdDoc.Open(sFilename)
         ' Acrobat reports success as COM True, which is -1 in VB, so any other value counts as
         ' failure. The End below closes the whole application.
         If bok <> -1 Then
@@ -40,16 +40,16 @@ Public Class Form1
             End
         End If
 
-        Dim avJS As Object
-        avJS = avDoc.GetJSObject
+        Dim pdJS As Object
+        pdJS = pdDoc.GetJSObject
         Dim oBlack As Object
-        oBlack = avJS.color.black
+        oBlack = pdJS.color.black
 
         Dim sFilenameReport As String = Nothing
         If chkUseFullPath.Checked Then
             sFilenameReport = sFilename
         Else
-            sFilenameReport = avDoc.GetFileName()
+            sFilenameReport = pdDoc.GetFileName()
         End If
 
         Dim fi As FileInfo
@@ -62,15 +62,15 @@ Public Class Form1
 
         ' The page range is zero-based and inclusive. A 5-page file gives 0 to 4, so every page is
         ' stamped.
-        avJS.addWatermarkFromText(sFilenameReport, 1, "Helvetica", CType(nFontSize.Value, Integer), oBlack, 0, avDoc.GetNumPages - 1, True, True, True, 1, 4, 0, CType(nPointsAboveBottom.Value, Integer), False, 1.0, False, 0, 1.0)
+        pdJS.addWatermarkFromText(sFilenameReport, 1, "Helvetica", CType(nFontSize.Value, Integer), oBlack, 0, pdDoc.GetNumPages - 1, True, True, True, 1, 4, 0, CType(nPointsAboveBottom.Value, Integer), False, 1.0, False, 0, 1.0)
 
         Dim sOutputFile As String = Path.Combine(fi.DirectoryName, "output", fi.Name)
-        bok = avDoc.Save(33, sOutputFile)
+        bok = pdDoc.Save(33, sOutputFile)
 
-        avDoc.Close()
-        avDoc = Nothing
+        pdDoc.Close()
+        pdDoc = Nothing
 
-        avJS = Nothing
+        pdJS = Nothing
 
         acroApp = CreateObject("AcroExch.App")
         ' Acrobat is shut down only when the viewer shows no documents, so files the user has open
